@@ -66,7 +66,7 @@ Public Class AboutForm
             ' Set after Clear and before any AppendText, so every appended run takes this font and
             ' colour until changed.
             .SelectionFont = New Drawing.Font(WindowsFontName, 9, FontStyle.Regular)
-            .SelectionColor = Color.Black
+            .SelectionColor = Drawing.Color.Black
 
             ' Start
             .AppendText("The first version of this program was made for many, many years ago, when the files were saved in floppy disks of 5 ¼ inches!" & vbCrLf & vbCrLf)
@@ -81,10 +81,10 @@ Public Class AboutForm
             .AppendText("I hope the ""Arquivo"" will be useful to You." & vbCrLf & _
                         "We welcome your comments, suggestions and description of any ""bugs"" to: ")
             ' eMail
-            .SelectionColor = Color.Brown
+            .SelectionColor = Drawing.Color.Brown
             .AppendText("feedback@mail.example")
             ' Date
-            .SelectionColor = Color.Black
+            .SelectionColor = Drawing.Color.Black
             .AppendText("." & vbCrLf & "March 2014.")
 
             ' Only History sets Visible; Manual relies on History having run first from
@@ -99,24 +99,24 @@ Public Class AboutForm
         With RichTextBox
             .Clear()
             .SelectionFont = New Drawing.Font(WindowsFontName, 9, FontStyle.Regular)
-            .SelectionColor = Color.Black
+            .SelectionColor = Drawing.Color.Black
 
             ' Start
             .AppendText("The purpose of this application is to catalog the names of all files stored on floppy disks, CD, DVD, hard drives, USB pen drives, network drives, etc.. " & vbCrLf & _
                         "Simply place the CD (DVD or USB Pen) on the corresponding drive, select the respective unit and click ")
             ' Catalogue
-            .SelectionColor = Color.Brown
+            .SelectionColor = Drawing.Color.Brown
             .AppendText("Catalogue")
-            .SelectionColor = Color.Black
+            .SelectionColor = Drawing.Color.Black
             .AppendText("." & vbCrLf & "To catalog hard disks simply select the corresponding drive. Actually, You can catalog everything, including network drives that are referenced in your system." & vbCrLf & _
                         "You can choose the type of files you want to catalog. Although, I did not find much interest in cataloging hidden or system files ""Arquivo"" gives you that possibility." & vbCrLf & vbCrLf)
             .AppendText("You should enter a reference that identifies the media you want to catalog, eg: "" CD0001 "" or "" DVD_0001 "", "" HD_XPTO "", "" USB_T001 "", "" NET_001 "" ""Photos of Marta"", or even a date ""22 Jan 2014"", for example. Of course, You should label the support itself with the some reference." & vbCrLf & vbCrLf)
             .AppendText("At any time, you can view or print a list of the entire contents of any reference. The view/printing will be formated in one of three modes: ""Explorer"", ""Full List"" or ""Tree""." & vbCrLf & vbCrLf)
             .AppendText("To quickly locate any file or folder, click ")
             ' Localize
-            .SelectionColor = Color.Brown
+            .SelectionColor = Drawing.Color.Brown
             .AppendText("Localize")
-            .SelectionColor = Color.Black
+            .SelectionColor = Drawing.Color.Black
             .AppendText(", , type some text that you will remember (name, part of name, date, etc..) and ""Arquivo"" returns the reference of the media on which were stored the files containing " & _
                         "the search string." & vbCrLf & vbCrLf & vbCrLf & vbCrLf)
 

@@ -36,7 +36,7 @@ Public Class ArquivoForm
         Licence = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER" & "\Software\BelneTorArq", "status", Nothing))
 
         If Licence Is Nothing Then
-            IniDay = Day(Now)
+            IniDay = DateAndTime.Day(Now)
             IniMonth = Month(Now)
             IniYear = Year(Now)
             Licence = "ARQ!tGx|#" & IniDay & "/" & IniMonth & "/" & IniYear & "#"
@@ -137,7 +137,7 @@ Public Class ArquivoForm
             Licence = CStr(RegistoFORM.RegistoNumber.Text)
 
             If VerificarRegisto(Licence) Then
-                IniDay = Day(Now)
+                IniDay = DateAndTime.Day(Now)
                 IniMonth = Month(Now)
                 IniYear = Year(Now)
 
