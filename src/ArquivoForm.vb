@@ -307,7 +307,7 @@ ErrorRoutine:
 
         'Searching
         itemIndex = 0
-        ArqFileList = Dir(ArqFilesPath & "*.ARQ", FileAttribute.Archive)
+        ArqFileList = Dir(ArqFilesPath & "*.arq", FileAttribute.Archive)
 
         Dim str As String = vbTab
 
@@ -320,7 +320,7 @@ ErrorRoutine:
                 ArqFileRead = objReader.ReadLine()
 
                 If InStr(UCase(ArqFileRead), StringToSearch) > 0 Then
-                    ' The first column holds the catalogue name without its 4-character ".ARQ"
+                    ' The first column holds the catalogue name without its 4-character ".arq"
                     ' extension.
                     ListViewData.Items.Add(LSet(ArqFileList, Len(ArqFileList) - 4))
                     ListViewData.Items(itemIndex).SubItems.Add(ArqFileRead)
@@ -392,7 +392,7 @@ ErrorRoutine:
             Exit Sub
         End If
 
-        If Dir(ArqFilesPath & "*.ARQ", FileAttribute.Archive) = "" Then
+        If Dir(ArqFilesPath & "*.arq", FileAttribute.Archive) = "" Then
             MsgBox("There are no files cataloged." & vbCrLf & _
                    "Select ""Catalogue"" option from the main menu.", MsgBoxStyle.Information, "Arquivo")
             Exit Sub

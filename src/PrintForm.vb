@@ -639,9 +639,9 @@ L0:
         Dim arqFile As String
         ArqFilesList.Items.Clear()
         ArqFilesList.Sorted = True
-        ' Each match loses its last four characters, so "Disk1.ARQ" becomes "Disk1". OK_BT_Click
+        ' Each match loses its last four characters, so "Disk1.arq" becomes "Disk1". OK_BT_Click
         ' and ArqFilesList_Click add ".arq" back. The loop ends when Dir() has no more matches.
-        arqFile = Dir(ArqFilesPath & "*.ARQ", FileAttribute.Archive)
+        arqFile = Dir(ArqFilesPath & "*.arq", FileAttribute.Archive)
         While IO.File.Exists(ArqFilesPath & arqFile)
             ArqFilesList.Items.Add(LSet(arqFile, Len(arqFile) - 4))
             arqFile = Dir()
