@@ -173,7 +173,6 @@ L0:
         If Not GetArqListStatus() Then Exit Sub
         ArqFileName = ArqFilesPath & ArqFilesList.SelectedItem & ".arq"
         ChecksStatus()
-        TreeList(ArqFileName)
     End Sub
 
     Private Function GetArqListStatus() As Boolean

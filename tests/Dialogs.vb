@@ -69,6 +69,8 @@ Public MustInherit Class ProgramTest
     Protected Sub New()
         If Directory.Exists(DataPath) Then Directory.Delete(DataPath, True)
         Registry.CurrentUser.DeleteSubKeyTree("Software\BelneTorArq", False)
+        ' A start is a new process, where this is still False.
+        Global.Arquivo.Arquivo.DontRunArquivo = False
     End Sub
 
     ''' <summary>Creates a form as the program does and shows it.</summary>
@@ -94,6 +96,15 @@ Public MustInherit Class ProgramTest
     Protected Shared Sub WriteCatalogue(Reference As String, ParamArray Lines() As String)
         Directory.CreateDirectory(CataloguePath)
         File.WriteAllLines(Path.Combine(CataloguePath, Reference & ".arq"), Lines)
+    End Sub
+
+    ''' <summary>Makes a folder the unit that the program catalogues, through stubs/unit.sh.</summary>
+    Protected Shared Sub MountUnit(Folder As String)
+        Dim Script = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(ProgramTest).Assembly.Location), "..", "..", "..", "..", "stubs", "unit.sh"))
+        Using Mount = Process.Start(New ProcessStartInfo("bash", """" & Script & """ """ & Folder & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Mount.WaitForExit()
+            Assert.Equal(0, Mount.ExitCode)
+        End Using
     End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
