@@ -107,6 +107,11 @@ Public MustInherit Class ProgramTest
         End Using
     End Sub
 
+    ''' <summary>Raises an event of a control as the user's mouse would, through its On… method.</summary>
+    Protected Shared Sub Raise(Target As Control, Handler As String, Args As EventArgs)
+        Target.GetType().GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, {Args})
+    End Sub
+
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         For Each Window As Form In Opened
             Window.Dispose()
