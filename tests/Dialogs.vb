@@ -35,7 +35,8 @@ Public Class Dialogs
         Else
             Messages.Add("[" & Window.Name & "]")
             If TypeOf Given Is Action(Of Form) Then
-                CType(Given, Action(Of Form))(Window)
+                ' Worked from the dialog's own loop, so what it opens in turn is answered too.
+                Window.BeginInvoke(Given, Window)
             Else
                 Window.DialogResult = Given
             End If
