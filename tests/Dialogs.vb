@@ -102,7 +102,7 @@ Public MustInherit Class ProgramTest
     ''' <summary>Makes a folder the unit that the program catalogues, through stubs/unit.sh.</summary>
     Protected Shared Sub MountUnit(Folder As String)
         Dim Script = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(ProgramTest).Assembly.Location), "..", "..", "..", "..", "stubs", "unit.sh"))
-        Using Mount = Process.Start(New ProcessStartInfo("bash", """" & Script & """ """ & Folder & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Using Mount = Diagnostics.Process.Start(New ProcessStartInfo("bash", """" & Script & """ """ & Folder & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Mount.WaitForExit()
             Assert.Equal(0, Mount.ExitCode)
         End Using

@@ -22,7 +22,7 @@ Public Class PrintTests
     End Function
 
     Private Shared Function Run(Command As String, Arguments As String) As String
-        Using Child = Process.Start(New ProcessStartInfo(Command, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Using Child = Diagnostics.Process.Start(New ProcessStartInfo(Command, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim Output = Child.StandardOutput.ReadToEnd()
             Child.WaitForExit()
             Return Output
