@@ -68,7 +68,7 @@ Public Class PrintTests
     Public Sub NothingIsPrintedOnNoOrWithoutAView()
         Dim Explorer = Open(Of PrintForm)()
         Dim Pages As Integer, Text As String = ""
-        Assert.Equal(0, Print(Explorer, DialogResult.Yes, Pages, Text))
+        Assert.Equal(0, Print(Explorer, DialogResult.OK, Pages, Text))
         Assert.Contains("Arquivo: Select a reference from the list.", Text)
 
         Explorer = Show("Disc1", "RadioTotal")
