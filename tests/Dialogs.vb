@@ -2,9 +2,9 @@ Imports Microsoft.Win32
 
 ''' <summary>
 ''' Answers the message boxes and modal dialogs that the program opens while a test drives it, and
-''' records each message box as "title: text" and each other dialog as "[its name]". The answers are taken in the order the windows
-''' open: a DialogResult for a message box, or an Action(Of Form) that works a dialog; once they
-''' run out, a message box gets OK.
+''' records each message box as "title: text" and each other dialog as "[its name]". The answers
+''' are taken in the order the windows open: a DialogResult for a message box, or an Action(Of
+''' Form) that works a dialog; once they run out, a message box gets OK.
 ''' </summary>
 Public Class Dialogs
     Implements IDisposable
@@ -98,6 +98,24 @@ Public MustInherit Class ProgramTest
         Directory.CreateDirectory(CataloguePath)
         File.WriteAllLines(Path.Combine(CataloguePath, Reference & ".arq"), Lines)
     End Sub
+
+    Protected Const Day1 As String = "15/12/2026 16:53:02"
+
+    ''' <summary>Writes the catalogue Disc1: a file at the root, one in a folder and two nested.</summary>
+    Protected Shared Sub WriteDisc1()
+        WriteCatalogue("Disc1", "readme.txt → 3 B|" & Day1, "pics\p1.jpg → 2 B|" & Day1, "docs\a.bin → 1,50 KB|" & Day1, "docs\sub\k.dat → 1024 B|" & Day1)
+    End Sub
+
+    ''' <summary>Starts the program, then opens Print/Explorer, clicks the reference, the mode's button and OK.</summary>
+    Protected Function ShowReference(Reference As String, Mode As String) As PrintForm
+        If Not Opened.Any() Then Open(Of ArquivoForm)()
+        Dim Explorer = Open(Of PrintForm)()
+        Explorer.ArqFilesList.SelectedItem = Reference
+        Raise(Explorer.ArqFilesList, "OnClick", EventArgs.Empty)
+        CType(Explorer.GroupMode.Controls(Mode), RadioButton).Checked = True
+        Explorer.OK_BT.PerformClick()
+        Return Explorer
+    End Function
 
     ''' <summary>Makes a folder the unit that the program catalogues, through stubs/unit.sh.</summary>
     Protected Shared Sub MountUnit(Folder As String)

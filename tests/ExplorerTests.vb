@@ -1,21 +1,9 @@
 Public Class ExplorerTests
     Inherits ProgramTest
 
-    Private Const Day1 As String = "15/12/2026 16:53:02"
-
     Public Sub New()
-        WriteCatalogue("Disc1", "readme.txt → 3 B|" & Day1, "pics\p1.jpg → 2 B|" & Day1, "docs\a.bin → 1,50 KB|" & Day1, "docs\sub\k.dat → 1024 B|" & Day1)
+        WriteDisc1()
     End Sub
-
-    ''' <summary>Opens Print/Explorer and clicks the reference, then the mode's button and OK.</summary>
-    Private Function Show(Mode As Func(Of PrintForm, RadioButton)) As PrintForm
-        Dim Explorer = Open(Of PrintForm)()
-        Explorer.ArqFilesList.SelectedItem = "Disc1"
-        Raise(Explorer.ArqFilesList, "OnClick", EventArgs.Empty)
-        Mode(Explorer).Checked = True
-        Explorer.OK_BT.PerformClick()
-        Return Explorer
-    End Function
 
     Private Shared Function Rows(List As ListView) As String()
         Return List.Items.Cast(Of ListViewItem).Select(Function(Item) String.Join("|", Item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(S) S.Text))).ToArray()
@@ -23,7 +11,7 @@ Public Class ExplorerTests
 
     <Fact>
     Public Sub ExplorerShowsFoldersThenFilesAndWalksThePath()
-        Dim Explorer = Show(Function(F) F.RadioParcial)
+        Dim Explorer = ShowReference("Disc1", "RadioParcial")
         Assert.Equal({"docs|Folder| | ", "pics|Folder| | ", "readme.txt|File|" & Day1 & "|3 B"}, Rows(Explorer.ListViewData))
         Assert.False(Explorer.PicBack.Enabled)
 
@@ -44,7 +32,7 @@ Public Class ExplorerTests
 
     <Fact>
     Public Sub IndexedListsEveryFileByNameWithItsPath()
-        Dim Explorer = Show(Function(F) F.RadioTotal)
+        Dim Explorer = ShowReference("Disc1", "RadioTotal")
         Assert.Equal({"a.bin|" & Day1 & "|1,50 KB|docs", "k.dat|" & Day1 & "|1024 B|docs\sub", "p1.jpg|" & Day1 & "|2 B|pics", "readme.txt|" & Day1 & "|3 B|"},
                      Rows(Explorer.ListViewData).OrderBy(Function(R) R))
         Assert.Equal(SortOrder.Ascending, Explorer.ListViewData.Sorting)
@@ -52,7 +40,7 @@ Public Class ExplorerTests
 
     <Fact>
     Public Sub TreeLaysEachLevelOutAsAColumnAndKeepsTheCellKinds()
-        Dim Explorer = Show(Function(F) F.RadioTree)
+        Dim Explorer = ShowReference("Disc1", "RadioTree")
         Dim List = Explorer.ListViewData
         Assert.Equal({"Root", "Expansion 1", "Expansion 2"}, List.Columns.Cast(Of ColumnHeader).Select(Function(C) C.Text))
         Assert.Equal({"docs|sub|k.dat", " |a.bin| ", "pics|p1.jpg| ", "readme.txt| | "}, Rows(List))

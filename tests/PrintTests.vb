@@ -3,23 +3,11 @@ Imports System.Text.RegularExpressions
 Public Class PrintTests
     Inherits ProgramTest
 
-    Private Const Day1 As String = "15/12/2026 16:53:02"
     Private Shared ReadOnly Printed As String = If(Environment.GetEnvironmentVariable("ARQUIVO_PRINTED"), "/var/spool/cups-arquivo/printed.ps")
 
     Public Sub New()
-        WriteCatalogue("Disc1", "readme.txt → 3 B|" & Day1, "pics\p1.jpg → 2 B|" & Day1, "docs\a.bin → 1,50 KB|" & Day1, "docs\sub\k.dat → 1024 B|" & Day1)
+        WriteDisc1()
     End Sub
-
-    ''' <summary>Starts the program, then opens Print/Explorer on a reference in a mode, as the user does.</summary>
-    Private Function Show(Reference As String, Mode As String) As PrintForm
-        If Not Opened.Any() Then Open(Of ArquivoForm)()
-        Dim Explorer = Open(Of PrintForm)()
-        Explorer.ArqFilesList.SelectedItem = Reference
-        Raise(Explorer.ArqFilesList, "OnClick", EventArgs.Empty)
-        CType(Explorer.GroupMode.Controls(Mode), RadioButton).Checked = True
-        Explorer.OK_BT.PerformClick()
-        Return Explorer
-    End Function
 
     Private Shared Function Run(Command As String, Arguments As String) As String
         Using Child = Diagnostics.Process.Start(New ProcessStartInfo(Command, Arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
@@ -54,7 +42,7 @@ Public Class PrintTests
     <InlineData("RadioTotal", "Reference contents: (Disc1)", "k.dat")>
     <InlineData("RadioTree", "Reference contents: (Disc1)", "k.dat")>
     Public Sub EachViewPrintsOneJobOnYes(Mode As String, Header As String, Name As String)
-        Dim Explorer = Show("Disc1", Mode)
+        Dim Explorer = ShowReference("Disc1", Mode)
         Dim Pages As Integer, Text As String = ""
 
         Assert.Equal(1, Print(Explorer, DialogResult.Yes, Pages, Text))
@@ -71,7 +59,7 @@ Public Class PrintTests
         Assert.Equal(0, Print(Explorer, DialogResult.OK, Pages, Text))
         Assert.Contains("Arquivo: Select a reference from the list.", Text)
 
-        Explorer = Show("Disc1", "RadioTotal")
+        Explorer = ShowReference("Disc1", "RadioTotal")
         Assert.Equal(0, Print(Explorer, DialogResult.No, Pages, Text))
         Assert.Contains("Proceed with printing of: (Disc1)", Text)
     End Sub
@@ -80,7 +68,7 @@ Public Class PrintTests
     Public Sub TreeWiderThanThePagePrintsInTiles()
         Dim Deep = String.Join("\", Enumerable.Range(1, 12).Select(Function(N) "a folder with a rather long name " & N))
         WriteCatalogue("Deep", Deep & "\last.txt → 3 B|" & Day1, "top.txt → 1 B|" & Day1)
-        Dim Explorer = Show("Deep", "RadioTree")
+        Dim Explorer = ShowReference("Deep", "RadioTree")
         Dim Pages As Integer, Text As String = ""
 
         Assert.Equal(1, Print(Explorer, DialogResult.Yes, Pages, Text))
@@ -93,7 +81,7 @@ Public Class PrintTests
 
     <Fact>
     Public Sub PrintSetupSavesWhatTheNextPrintUsesAndRefusesAMarginThatIsNoNumber()
-        Dim Explorer = Show("Disc1", "RadioParcial")
+        Dim Explorer = ShowReference("Disc1", "RadioParcial")
         Dim Restored As String = "", Dimensions As String = ""
         Dim Shown = Answering(Sub() Explorer.PrintConfig_BT.PerformClick(),
                               New Action(Of Form)(Sub(Window)
