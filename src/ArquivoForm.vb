@@ -818,7 +818,7 @@ SaveError:
         ActivateBT.Text = "Activate"
         Exit Sub
 ErrorRoutine:
-        MsgBox(Err.ToString, MsgBoxStyle.Critical, "Incialize. ArquivoForm")
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Incialize. ArquivoForm")
         Err.Clear()
         Resume Next
     End Sub

@@ -133,6 +133,7 @@ ErrorTrap:
         Dim OK As Boolean = False
         Dim ps As PaperSize
         Dim MyPrinterSettings As New System.Drawing.Printing.PrinterSettings
+        MyPrinterSettings.PrinterName = PrinterName
 
         For Each ps In MyPrinterSettings.PaperSizes
 
@@ -471,7 +472,7 @@ ErrorTrap:
     Private Sub ConfigForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Close the form if the Escape key is pressed
         If e.KeyCode = Keys.Escape Then
-            Me.DialogResult = Windows.Forms.DialogResult.OK
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
             Me.Close()
         End If
 

@@ -593,7 +593,9 @@ L0:
     ''' other controls are placed relative to ListViewData.
     ''' </summary>
     Private Sub PrintForm_Resize(sender As Object, e As EventArgs) Handles Me.Resize
-        ' Resize the controls to fit the new size of the form.
+        ' Resize the controls to fit the new size of the form. A minimized form is left alone, so
+        ' restoring it finds the size of the last Resize and changes nothing.
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
 
         'Criamos duas variáveis para armazenar os coeficientes de variação entre o novo tamanho do form e o tamanho inicialmente medido dos controles
         Dim RW, RH As Double
@@ -1074,9 +1076,9 @@ L0:
         PageNum = 1
         ' set the paper size according the configuration specifications
         Dim Prt As New PrinterSettings
-        ' Prt is a new PrinterSettings for the default printer, so the name is matched in that
-        ' printer's paper list. When nothing matches, the PaperSize from the previous print is
-        ' kept, or none on the first print.
+        Prt.PrinterName = PrinterName
+        ' The name is matched in the configured printer's paper list. When nothing matches, the
+        ' PaperSize from the previous print is kept, or none on the first print.
         For Each pp As PaperSize In Prt.PaperSizes
             If pp.PaperName = PaperName Then
                 Me.PaperSize = pp
@@ -1133,7 +1135,7 @@ L0:
                 ' the sixth column overflows, so tile 0 holds columns 0 to 4.
                 totscale = totscale + StringHeight + ListViewData.Columns(I).Width * FontSize / ListViewData.Font.Size
                 If totscale > TextWidth Then
-                    totscale = 0
+                    totscale = StringHeight + ListViewData.Columns(I).Width * FontSize / ListViewData.Font.Size
                     Pack(Tiles) = I
                     Tiles = Tiles + 1
                 End If
@@ -1266,6 +1268,7 @@ L0:
         Do While HeaderPrint < Top_Margin + TextHeight - (3 * StringHeight)
             HeaderPrint = Top_Margin + (PrintLine * StringHeight)
             If CountItems = TotalData Then Exit Do
+            PrintFont.Dispose()
             PrintFont = New Font(FontName, FontSize, FontStyle.Regular)
             J = 0
             For I = Pack(CurTile) To Pack(CurTile + 1) - 1
@@ -1274,6 +1277,7 @@ L0:
                 ' shaded), above 0 a file, and -1 an empty cell that is not printed.
                 Level = ListView_GetSubItemImageIndex(ListViewData.Handle, CountItems, ListViewData.Columns(I).Index)
                 If Level > -1 Then
+                    PrintFont.Dispose()
                     If Level = 0 Then
                         PrintFont = New Font(FontName, FontSize, FontStyle.Bold)
                         If Color Then
@@ -1312,7 +1316,7 @@ L0:
         Else
             SplitString = "/" & TotalPages
         End If
-        StringSize = ev.Graphics.MeasureString("page " & PageNum & SplitString & "/" & TotalPages, PrintFont) 'font size calculation for print a string
+        StringSize = ev.Graphics.MeasureString("page " & PageNum & SplitString, PrintFont) 'font size calculation for print a string
         DistFromBaseLine = Left_Margin + (TextWidth / 2) - (StringSize.Width / 2) 'calculation the distance from base line
         ev.Graphics.DrawString("page " & PageNum & SplitString, PrintFont, Brushes.Black, DistFromBaseLine, Top_Margin + TextHeight, New StringFormat()) 'print a string with page number
         CurTile = CurTile + 1

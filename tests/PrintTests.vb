@@ -76,7 +76,7 @@ Public Class PrintTests
         Assert.True(Tiles.Success, Text)
         Assert.True(CInt(Tiles.Groups(1).Value) > 1)
         Assert.Equal(CInt(Tiles.Groups(2).Value), Pages)
-        Assert.Contains("a folder with a rather long name 12", Text)
+        Assert.Contains("last.txt", Text)
     End Sub
 
     <Fact>
@@ -104,5 +104,27 @@ Public Class PrintTests
         Assert.Equal(1, Print(Explorer, DialogResult.Yes, Pages, Text))
         ' A4 (210 x 297 mm) turned to landscape.
         Assert.Contains("%%DocumentMedia: 297x210mm 841 594", File.ReadAllText(Printed))
+    End Sub
+
+    <Fact>
+    Public Sub PrintSetupListsThePaperSizesOfTheChosenPrinter()
+        ' A second queue, a label printer whose paper sizes are not those of the default one.
+        Run("lpadmin", "-p Arquivo_Labels -E -v file:///dev/null -m drv:///sample.drv/dymo.ppd")
+        Try
+            Dim Explorer = ShowReference("Disc1", "RadioParcial")
+            Dim Papers As String() = Nothing
+            Answering(Sub() Explorer.PrintConfig_BT.PerformClick(),
+                      New Action(Of Form)(Sub(Window)
+                                              Dim Setup = CType(Window, ConfigForm)
+                                              Setup.ComboPrinters.SelectedItem = "Arquivo_Labels"
+                                              Papers = Setup.ComboPaperSizes.Items.Cast(Of String).ToArray()
+                                              Setup.OK_Button.PerformClick()
+                                          End Sub))
+            Assert.DoesNotContain("A4", Papers)
+            Assert.Equal(10, Papers.Length)
+            Assert.Equal({"Arquivo_Labels", Papers(0)}, File.ReadAllLines(ConfigPath).Skip(1).Take(2))
+        Finally
+            Run("lpadmin", "-x Arquivo_Labels")
+        End Try
     End Sub
 End Class
