@@ -320,6 +320,7 @@ ErrorTrap:
         If PrinterName <> ComboPrinters.SelectedItem Then
             PrinterName = CType(ComboPrinters.SelectedItem, String)
             ListPapers()
+            DrawMiniPage()
         End If
     End Sub
 

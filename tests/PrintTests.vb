@@ -112,16 +112,18 @@ Public Class PrintTests
         Run("lpadmin", "-p Arquivo_Labels -E -v file:///dev/null -m drv:///sample.drv/dymo.ppd")
         Try
             Dim Explorer = ShowReference("Disc1", "RadioParcial")
-            Dim Papers As String() = Nothing
+            Dim Papers As String() = Nothing, Dimensions As String = ""
             Answering(Sub() Explorer.PrintConfig_BT.PerformClick(),
                       New Action(Of Form)(Sub(Window)
                                               Dim Setup = CType(Window, ConfigForm)
                                               Setup.ComboPrinters.SelectedItem = "Arquivo_Labels"
                                               Papers = Setup.ComboPaperSizes.Items.Cast(Of String).ToArray()
+                                              Dimensions = Setup.LabelDimensions.Text
                                               Setup.OK_Button.PerformClick()
                                           End Sub))
             Assert.DoesNotContain("A4", Papers)
             Assert.Equal(10, Papers.Length)
+            Assert.Equal("Size: 28 mm x 89 mm", Dimensions)
             Assert.Equal({"Arquivo_Labels", Papers(0)}, File.ReadAllLines(ConfigPath).Skip(1).Take(2))
         Finally
             Run("lpadmin", "-x Arquivo_Labels")
