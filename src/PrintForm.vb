@@ -1133,9 +1133,12 @@ L0:
                 ' plus 20 for the icon. Example: 150-pixel columns with a 9-point screen font
                 ' printed at 7 points take about 20 + 150 × 7 / 9 ≈ 137 each. With TextWidth 749
                 ' the sixth column overflows, so tile 0 holds columns 0 to 4.
-                totscale = totscale + StringHeight + ListViewData.Columns(I).Width * FontSize / ListViewData.Font.Size
+                Dim colscale As Single = StringHeight + ListViewData.Columns(I).Width * FontSize / ListViewData.Font.Size
+                totscale = totscale + colscale
                 If totscale > TextWidth Then
-                    totscale = StringHeight + ListViewData.Columns(I).Width * FontSize / ListViewData.Font.Size
+                    ' The overflowing column starts the next tile, so its width opens that
+                    ' tile's total.
+                    totscale = colscale
                     Pack(Tiles) = I
                     Tiles = Tiles + 1
                 End If
