@@ -183,18 +183,18 @@ Public Class ArquivoForm
             ' ListPaths is used from index 1 and grows by 2000 whenever FileCount passes its upper
             ' bound.
             If FileCount > LenghtDim Then
-                LenghtDim += CLng(2000)
+                LenghtDim += 2000
                 ReDim Preserve ListPaths(LenghtDim)
             End If
 
             If (GetAttr(FDisc & FName) And FileAttribute.Directory) = FileAttribute.Directory Then
                 ' A leading "<" marks a directory. ListMore expands these entries and WriteArqFile
                 ' skips them.
-                ListPaths(CInt(FileCount)) = "<" & FDisc & FName
+                ListPaths(FileCount) = "<" & FDisc & FName
             Else
                 Archivo = My.Computer.FileSystem.GetFileInfo(FDisc & FName)
                 Str = FormatBytesStrings(Archivo.Length)
-                ListPaths(CInt(FileCount)) = FDisc & FName & " → " & Str & "|" & CStr(Archivo.LastWriteTime)
+                ListPaths(FileCount) = FDisc & FName & " → " & Str & "|" & Archivo.LastWriteTime
             End If
 
             Count.Text = Format(FileCount, "#,0.")
@@ -224,7 +224,7 @@ ErrorRoutine:
         ElseIf Bytes > 1024 Then
             Str = Format(Bytes / 1024, "f") & " KB"
         Else
-            Str = CStr(Bytes) & " B"
+            Str = Bytes & " B"
         End If
 
         Return Str
@@ -242,7 +242,7 @@ ErrorRoutine:
         ' one shared enumeration, so a directory must be read to the end before the next one
         ' starts.
         For i As Long = IniPos To LastPos
-            FileValue = ListPaths(CInt(i))
+            FileValue = ListPaths(i)
 
             If LSet(FileValue, 1) = "<" Then
                 ArqDirPath = FileValue.Remove(0, 1) & "\"
@@ -254,16 +254,16 @@ ErrorRoutine:
                         FileCount += 1
 
                         If FileCount > LenghtDim Then
-                            LenghtDim += CLng(2000)
+                            LenghtDim += 2000
                             ReDim Preserve ListPaths(LenghtDim)
                         End If
 
                         If (GetAttr(ArqDirPath & Btmp) And FileAttribute.Directory) = FileAttribute.Directory Then
-                            ListPaths(CInt(FileCount)) = "<" & ArqDirPath & Btmp
+                            ListPaths(FileCount) = "<" & ArqDirPath & Btmp
                         Else
                             Archivo = My.Computer.FileSystem.GetFileInfo(ArqDirPath & Btmp)
                             Str = FormatBytesStrings(Archivo.Length)
-                            ListPaths(CInt(FileCount)) = ArqDirPath & Btmp & " → " & Str & "|" & CStr(Archivo.LastWriteTime)
+                            ListPaths(FileCount) = ArqDirPath & Btmp & " → " & Str & "|" & Archivo.LastWriteTime
                         End If
 
                         Count.Text = Format(FileCount, "#,0.")
@@ -330,7 +330,7 @@ ErrorRoutine:
 
             objReader.Close()
             ArqFileList = Dir()
-            LabelResult.Text = CStr(ListViewData.Items.Count) & " matches found"
+            LabelResult.Text = ListViewData.Items.Count & " matches found"
         Loop
 
         ListViewData.Sorting = SortOrder.Ascending
@@ -467,13 +467,13 @@ ErrorRoutine:
                 Str = "Unavailable information"
             End If
 
-            DriveType = CLng(DriveInf.DriveType)
+            DriveType = DriveInf.DriveType
             ' The item text begins "(X:) ". ButtonOKClicked reads the drive letter from the second
             ' character.
             ListViewDrives.Items.Add("(" & LSet(DriveInf.Name, 2) & FixedStr & tmpVolume & " - " & Str)
             ' ImageIndex is DriveType minus 1: Removable 2→1, Fixed 3→2, Network 4→3, CDRom 5→4,
             ' Ram 6→5, matching the image keys. Unknown (0) gives -1, which means no image.
-            ListViewDrives.Items(TotalDrives).ImageIndex = CInt(DriveType - 1)
+            ListViewDrives.Items(TotalDrives).ImageIndex = DriveType - 1
             TotalDrives += 1
         Next
 
@@ -631,7 +631,7 @@ ErrorRoutine:
         Count.Text = Format(FileCount, "#,0.")
         Count.Refresh()
         MsgBox("Cataloguing data of (" & DriveSelected & ") finished!" & vbCrLf & _
-                  "-> " & CStr(LastPos) & " cataloged items.", MsgBoxStyle.Information, "Catalogue contents")
+                  "-> " & LastPos & " cataloged items.", MsgBoxStyle.Information, "Catalogue contents")
         CancelBT()
         Exit Sub
 ErrorRoutine:
@@ -652,7 +652,7 @@ ErrorRoutine:
         If Volume <> Nothing Then writer.WriteLine(Volume & " (Nome do volume)")
 
         For i As Long = 1 To FileCount
-            Dim FileString As String = ListPaths(CInt(i))
+            Dim FileString As String = ListPaths(i)
 
             ' Directory entries (leading "<") are not written. The first three characters ("X:\")
             ' are removed, so stored paths are relative to the root. Example: "D:\docs\a.txt → 12
@@ -667,7 +667,7 @@ ErrorRoutine:
         Exit Sub
 SaveError:
 
-        MsgBox("Error number: " & CStr(Err.Number) & _
+        MsgBox("Error number: " & Err.Number & _
                "Error description: " & ErrorToString(), MsgBoxStyle.Critical, "Catalogue contents" & "WriteArqFile")
         Err.Clear()
         Resume Next
@@ -834,8 +834,8 @@ ErrorRoutine:
             With Reader
                 ' The read order must match the nine lines written by SaveUserData.
                 CheckTxt = .ReadLine
-                PrinterName = (.ReadLine)
-                PaperName = (.ReadLine)
+                PrinterName = .ReadLine
+                PaperName = .ReadLine
                 Landscape = CBool(.ReadLine)
                 Color = CBool(.ReadLine)
                 Left_Margin = CSng(.ReadLine)
@@ -849,14 +849,14 @@ ErrorRoutine:
         Else 'If the file Config.User doesn't exist, save de default configuration
             Dim pd As New Printing.PrintDocument
             CheckTxt = "00"
-            PrinterName = (pd.PrinterSettings.PrinterName)
-            PaperName = (pd.PrinterSettings.PaperSizes(0).PaperName)
+            PrinterName = pd.PrinterSettings.PrinterName
+            PaperName = pd.PrinterSettings.PaperSizes(0).PaperName
             Landscape = pd.DefaultPageSettings.Landscape
             Color = pd.DefaultPageSettings.Color
-            Left_Margin = CSng("10")
-            Right_Margin = CSng("10")
-            Top_Margin = CSng("10")
-            Bottom_Margin = CSng("10")
+            Left_Margin = 10
+            Right_Margin = 10
+            Top_Margin = 10
+            Bottom_Margin = 10
             pd = Nothing
             SaveUserData()
         End If

@@ -282,7 +282,7 @@ L0:
             ' One column pair ("<", name) is added per segment. "A\B" gives columns: volume
             ' header, "<", "A", "<", "B". ListViewPath_ColumnClick rebuilds the path from these
             ' texts.
-            MoveList = Cpath.Split(CChar("\")).Length - 1
+            MoveList = Cpath.Split("\"c).Length - 1
             IndexStart = 0
             For i = 0 To MoveList 'scan the path for "\" and create columns
                 Pos = InStr(CurPathBK, "\")
@@ -769,8 +769,8 @@ L0:
                 If Pos > 0 Then
                     ' Counter ends as the largest number of path segments seen, which becomes the
                     ' column count of Grid. It stays 1 when every entry sits at the root.
-                    If Counter < Linha.Split(CChar("\")).Length Then
-                        Counter = Linha.Split(CChar("\")).Length
+                    If Counter < Linha.Split("\"c).Length Then
+                        Counter = Linha.Split("\"c).Length
                     End If
                     ' A nested entry "A\B\f.txt → 2 KB|<date>" becomes "!A\Bþ\f.txt → 2
                     ' KB|<date>", and after the next line "!A!Bþ!f.txt → 2 KB|<date>". A root
@@ -1155,12 +1155,12 @@ L0:
             If TotalPages = 1 Then
                 Msg = "1 page"
             Else
-                Msg = CStr(TotalPages) & " pages"
+                Msg = TotalPages & " pages"
             End If
             If Tiles = 1 Then
                 Msg2 = Msg & "?"
             Else
-                Msg2 = Msg & ", with " & CStr(Tiles) & " tiles, totalizing " & CStr(TotalPages * Tiles) & " printed pages?"
+                Msg2 = Msg & ", with " & Tiles & " tiles, totalizing " & TotalPages * Tiles & " printed pages?"
             End If
             If (MsgBox("In the option ""Tree"" option all data will be printed." & vbCrLf &
                       "Proceed with printing of (" & ArqFilesList.SelectedItem & ")," & vbCrLf &
@@ -1607,10 +1607,10 @@ L0:
             PaperName = PrtDoc.PrinterSettings.PaperSizes(0).PaperName
             Landscape = PrtDoc.DefaultPageSettings.Landscape
             Color = PrtDoc.DefaultPageSettings.Color
-            Left_Margin = CSng("10")
-            Right_Margin = CSng("10")
-            Top_Margin = CSng("10")
-            Bottom_Margin = CSng("10")
+            Left_Margin = 10
+            Right_Margin = 10
+            Top_Margin = 10
+            Bottom_Margin = 10
             SaveUserData()
         End If
     End Sub
