@@ -436,8 +436,7 @@ ErrorRoutine:
 
     Private Sub InputSearchTxt_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InputSearchTxt.KeyUp
 
-        ' Key code 13 is Enter.
-        If e.KeyValue = 13 Then ButtonOKClicked()
+        If e.KeyValue = Keys.Enter Then ButtonOKClicked()
     End Sub
 
 #End Region
@@ -808,7 +807,7 @@ SaveError:
         Me.Text = "Arquivo"
         Find_BT.Text = "Localize"
         Catalog_BT.Text = "Catalogue"
-        Print_BT.Text = "Print" & Chr(13) & Chr(10) & "Explorer"
+        Print_BT.Text = "Print" & vbCrLf & "Explorer"
         About_BT.Text = "About"
         Cancel_BT.Text = "Exit"
         CheckHidden.Text = "Hidden files"

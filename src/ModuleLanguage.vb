@@ -140,12 +140,12 @@ Module ModuleLanguage
     "We welcome your comments, suggestions and description of any ""bugs"" to: "
     '**** Manual
     Public Const ManualText1 As String = "The purpose of this application is to catalog the names of all files stored on floppy disks, CD, DVD, hard drives, USB pen drives, network drives, etc.. " & _
-        Chr(13) & Chr(10) & "Simply place the CD (DVD or USB Pen) on the corresponding drive, select the respective unit and click "
+        vbCrLf & "Simply place the CD (DVD or USB Pen) on the corresponding drive, select the respective unit and click "
     ''' <summary>
     ''' ManualText1 and ManualText2 each end with "click " and stop mid-sentence, and ManualText3
     ''' starts with a comma. The three are pieces of one text, with other words placed between them.
-    ''' Chr(13) &amp; Chr(10) is the same pair as vbCrLf. Here + joins strings as &amp; does, but if
-    ''' an operand were numeric, + would try to add, while &amp; always concatenates.
+    ''' Here + joins strings as &amp; does, but if an operand were numeric, + would try to add, while
+    ''' &amp; always concatenates.
     ''' </summary>
     Public Const ManualText2 As String = "To catalog hard disks simply select the corresponding drive. Actually, You can catalog everything, including network drives that are referenced in your system." + vbCrLf + _
         "You can choose the type of files you want to catalog. Although, I did not find much interest in cataloging hidden or system files ""Arquivo"" gives you that possibility." + vbCrLf + vbCrLf + _
@@ -155,7 +155,7 @@ Module ModuleLanguage
     ''' <summary>
     ''' Ends with two line breaks, leaving an empty line before whatever follows.
     ''' </summary>
-    Public Const ManualText3 As String = ", type some text that you will remember (name, part of name, date, etc..) and ""Arquivo"" returns the reference of the media on which were stored the files containing the search string." & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+    Public Const ManualText3 As String = ", type some text that you will remember (name, part of name, date, etc..) and ""Arquivo"" returns the reference of the media on which were stored the files containing the search string." & vbCrLf & vbCrLf
     '***** Registration
     Public Const ActivateNow As String = "Activate"
     Public Const TextRegistration_1 As String = "Type (or paste) here your activation code:"
