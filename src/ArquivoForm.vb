@@ -309,8 +309,6 @@ ErrorRoutine:
         itemIndex = 0
         ArqFileList = Dir(ArqFilesPath & "*.arq", FileAttribute.Archive)
 
-        Dim str As String = vbTab
-
         ' Dir returns "" when the files are exhausted, and File.Exists on the bare folder path is
         ' False, which ends the loop.
         Do While File.Exists(ArqFilesPath & ArqFileList)

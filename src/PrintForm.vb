@@ -886,8 +886,6 @@ L0:
         ' From here on GridCopy, Dates and FileSizes are indexed by the displayed row and column
         ' of ListViewData. DataPreview_MouseUp looks up hit-test positions in them directly.
         ReDim GridCopy(TextLista.Items.Count, ColunasLista.Items.Count)
-        Dim Level2 As Integer = 0
-        Dim Root2 As Integer = 0
         For I1 = 0 To TextLista.Items.Count - 1
             For J = 0 To ColunasLista.Items.Count - 1
                 GridCopy(I1, J) = Grid(TextLista.Items(I1), ColunasLista.Items(J))
@@ -934,7 +932,6 @@ L0:
                 If Linha = "" Then Linha = " "
                 If LSet(Linha, 1) = "!" Then 'if the first character is "!" then is a folder
                     Linha = Linha.Remove(0, 1) ' remove the first character
-                    Linha = Linha
                     Level = 0 ' level to add the icon
                 ElseIf Linha <> " " Then
                     Level = GetIconIndex(Path.GetExtension(Linha)) 'else get icon index according the file type
@@ -960,7 +957,6 @@ L0:
                     If Linha = "" Then Linha = " "
                     If LSet(Linha, 1) = "!" Then ' add icon, setting the background
                         Linha = Linha.Remove(0, 1)
-                        Linha = Linha
                         Level = 0
                     ElseIf Linha <> " " Then
                         Level = GetIconIndex(Path.GetExtension(Linha))
@@ -1118,10 +1114,7 @@ L0:
         If RadioTree.Checked Then ' option "Tree" selected for printing
             FontSize = 7
             PrintFont = New Font(FontName, FontSize, FontStyle.Regular)
-            Tiles = 1
             StringHeight = 20
-            Dim alaj As Integer = 0
-            Tiles = 0
             ' Pack(t) is the first column of tile t and Pack(Tiles) the column count. Each tile is
             ' a strip of columns that fits the text width and is printed on its own sheet.
             ReDim Pack(ListViewData.Columns.Count)
@@ -1557,22 +1550,18 @@ L0:
         ' --- functions ---
         ' Check if the file name size fits in assigned column
         ' return the fitting size of the file name
-        Dim NewString As String
         StringSize = evv.Graphics.MeasureString(StringToCheck, PrintFont)
         If StringSize.Width > Pos Then
-            Dim StringSizeTemp As New SizeF
-            StringSizeTemp = evv.Graphics.MeasureString("... ", PrintFont)
+            Dim StringSizeTemp As SizeF = evv.Graphics.MeasureString("... ", PrintFont)
             For J = 1 To Len(StringToCheck)
                 Dim TempString As String = Mid(StringToCheck, 1, J)
                 StringSize = evv.Graphics.MeasureString(TempString, PrintFont)
                 If StringSize.Width > Pos - StringSizeTemp.Width Then
-                    NewString = TempString & "..."
-                    Return NewString
+                    Return TempString & "..."
                 End If
             Next
         End If
-        NewString = StringToCheck
-        Return NewString
+        Return StringToCheck
     End Function
 
     ''' <summary>
