@@ -246,10 +246,10 @@ ErrorRoutine:
 
             If LSet(FileValue, 1) = "<" Then
                 ArqDirPath = FileValue.Remove(0, 1) & "\"
-                Dim Btmp As String = Dir(ArqDirPath, Attributes)
+                Dim FName As String = Dir(ArqDirPath, Attributes)
 
-                Do While Btmp <> Nothing
-                    If Btmp <> "." And Btmp <> ".." Then
+                Do While FName <> Nothing
+                    If FName <> "." And FName <> ".." Then
                         ListMore = True
                         FileCount += 1
 
@@ -258,19 +258,19 @@ ErrorRoutine:
                             ReDim Preserve ListPaths(LenghtDim)
                         End If
 
-                        If (GetAttr(ArqDirPath & Btmp) And FileAttribute.Directory) = FileAttribute.Directory Then
-                            ListPaths(FileCount) = "<" & ArqDirPath & Btmp
+                        If (GetAttr(ArqDirPath & FName) And FileAttribute.Directory) = FileAttribute.Directory Then
+                            ListPaths(FileCount) = "<" & ArqDirPath & FName
                         Else
-                            Archivo = My.Computer.FileSystem.GetFileInfo(ArqDirPath & Btmp)
+                            Archivo = My.Computer.FileSystem.GetFileInfo(ArqDirPath & FName)
                             Str = FormatBytesStrings(Archivo.Length)
-                            ListPaths(FileCount) = ArqDirPath & Btmp & " → " & Str & "|" & Archivo.LastWriteTime
+                            ListPaths(FileCount) = ArqDirPath & FName & " → " & Str & "|" & Archivo.LastWriteTime
                         End If
 
                         Count.Text = Format(FileCount, "#,0.")
                         Count.Refresh()
                     End If
 
-                    Btmp = Dir()
+                    FName = Dir()
                 Loop
             End If
         Next
@@ -566,7 +566,7 @@ ErrorRoutine:
 
     Private Sub CatalogAll(ByVal Name As String)
         On Error GoTo ErrorRoutine
-        Dim Path, tmpVolume As String
+        Dim Path, FName As String
         Dim IniPos, LastPos As Long
         Dim Result As MsgBoxResult = MsgBoxResult.Yes
         Dim Volume As String = ""
@@ -610,10 +610,10 @@ ErrorRoutine:
         ' Dir with the Volume attribute returns the volume label rather than a file.
         Volume = Dir(Path, FileAttribute.Volume)
         ' This first Dir call starts the root enumeration; each ListRoot call consumes one name.
-        tmpVolume = Dir(Path, Attributes)
+        FName = Dir(Path, Attributes)
 
-        Do While ListRoot(Path, tmpVolume)
-            tmpVolume = Dir()
+        Do While ListRoot(Path, FName)
+            FName = Dir()
         Loop
 
         ' The loop repeats until a pass adds nothing. LastPos then equals FileCount, which is the
