@@ -154,7 +154,7 @@ Public Class PrintForm
     ''' the stored cell no longer exists, the error is swallowed and the label stays visible.
     ''' </summary>
     Private Sub RemoveLabelFileInfo()
-        On Error GoTo L0
+        On Error GoTo ErrorRoutine
         If LabelInfo.Visible Then
             With ListViewData
                 .Items(OldClick_X).SubItems(OldClick_Y).BackColor = OldBackColor
@@ -163,7 +163,7 @@ Public Class PrintForm
             LabelInfo.Visible = False
         End If
         Exit Sub
-L0:
+ErrorRoutine:
         Err.Clear()
     End Sub
 
@@ -651,7 +651,7 @@ L0:
 
     Private Function GetIconIndex(ext As String) As Integer
         '  set the icon differnte from files and folders
-        On Error GoTo L0
+        On Error GoTo ErrorRoutine
         ' Entries with no extension, and any failure below, get index 1, the generic file icon.
         If ext = "" Or ext = " " Then Return 1
         Dim fileIcon As Icon = SystemIcons.WinLogo
@@ -668,7 +668,7 @@ L0:
             My.Computer.FileSystem.DeleteFile(ArqFilesPath & "_" & ext)
         End If
         Return IconsImageList.Images.IndexOfKey(ext)
-L0:
+ErrorRoutine:
         Err.Clear()
         Return 1
     End Function
@@ -727,7 +727,7 @@ L0:
         Dim StreamLeitor As StreamReader
         Dim Linha As String
         Dim Counter As Integer
-        Dim Level As Integer
+        Dim IconIndex As Integer
         Dim I, J, I1, I2 As Integer
         'preparing listviewpath
         With ListViewPath
@@ -932,11 +932,11 @@ L0:
                 If Linha = "" Then Linha = " "
                 If LSet(Linha, 1) = "!" Then 'if the first character is "!" then is a folder
                     Linha = Linha.Remove(0, 1) ' remove the first character
-                    Level = 0 ' level to add the icon
+                    IconIndex = 0 ' folder icon
                 ElseIf Linha <> " " Then
-                    Level = GetIconIndex(Path.GetExtension(Linha)) 'else get icon index according the file type
+                    IconIndex = GetIconIndex(Path.GetExtension(Linha)) 'else get icon index according the file type
                 Else
-                    Level = -1 ' else, there are no level to be added
+                    IconIndex = -1 ' else, there is no icon to be added
                 End If
                 ' Image index 0 is the folder icon and 1 the plain file icon; -1 marks an empty
                 ' cell that gets no image. PrintTree reads the same indices back to decide shading
@@ -945,28 +945,28 @@ L0:
                 ' Without this, the per-subitem BackColor set below would be ignored in favour of
                 ' the item style.
                 .Items(.Items.Count - 1).UseItemStyleForSubItems = False
-                If Level > -1 Then ' add icon, setting the background
+                If IconIndex > -1 Then ' add icon, setting the background
                     ' ListViewSubItem has no image property, so the index is set through
                     ' LVM_SETITEM. It only shows because LVS_EX_SUBITEMIMAGES was enabled before
                     ' filling.
-                    ListView_SetSubItemImageIndex(.Handle, I1, .Columns(0).Index, Level)
-                    If Level = 0 Then .Items(I1).SubItems(0).BackColor = System.Drawing.Color.LemonChiffon
+                    ListView_SetSubItemImageIndex(.Handle, I1, .Columns(0).Index, IconIndex)
+                    If IconIndex = 0 Then .Items(I1).SubItems(0).BackColor = System.Drawing.Color.LemonChiffon
                 End If
                 For J = 1 To ColunasLista.Items.Count - 1 ' do the same with sublevels
                     Linha = GridCopy(I1, J) 'copy all this to the current column
                     If Linha = "" Then Linha = " "
                     If LSet(Linha, 1) = "!" Then ' add icon, setting the background
                         Linha = Linha.Remove(0, 1)
-                        Level = 0
+                        IconIndex = 0
                     ElseIf Linha <> " " Then
-                        Level = GetIconIndex(Path.GetExtension(Linha))
+                        IconIndex = GetIconIndex(Path.GetExtension(Linha))
                     Else
-                        Level = -1
+                        IconIndex = -1
                     End If
                     .Items(I1).SubItems.Add(Linha)
-                    If Level > -1 Then
-                        ListView_SetSubItemImageIndex(.Handle, I1, .Columns(J).Index, Level)
-                        If Level = 0 Then .Items(I1).SubItems(J).BackColor = System.Drawing.Color.LemonChiffon
+                    If IconIndex > -1 Then
+                        ListView_SetSubItemImageIndex(.Handle, I1, .Columns(J).Index, IconIndex)
+                        If IconIndex = 0 Then .Items(I1).SubItems(J).BackColor = System.Drawing.Color.LemonChiffon
                     End If
                 Next
             Next
@@ -989,28 +989,28 @@ L0:
 
     Private Sub DataPreview_MouseUp(sender As Object, e As MouseEventArgs) Handles ListViewData.MouseUp
         RemoveLabelFileInfo()
-        On Error GoTo L0
+        On Error GoTo ErrorRoutine
         If RadioTotal.Checked Then Exit Sub
         If RadioParcial.Checked Then
             If ListViewData.Items.Count = 0 Then Exit Sub
-            ' With no selected item this raises an error that L0 swallows, so a click on empty
-            ' space does nothing.
+            ' With no selected item this raises an error that ErrorRoutine swallows, so a click on
+            ' empty space does nothing.
             Dim selItem As ListViewItem = ListViewData.SelectedItems(0)
             Dim selText As String = selItem.SubItems(1).Text
             If selText <> "Folder" Then Exit Sub
             ' CurPath is only extended when the clicked row is a folder.
-            Dim ArrayTemp As String = CurPath
+            Dim OldCurPath As String = CurPath
             If CurPath = "" Then
                 CurPath = selItem.Text
             Else
                 CurPath = CurPath & "\" & selItem.Text
             End If
-            If ArrayTemp <> CurPath Then
+            If OldCurPath <> CurPath Then
                 ShowCurPath(CurPath)
             End If
         ElseIf RadioTree.Checked Then
             ' A click outside any item leaves Item as Nothing, and the resulting error ends the
-            ' handler through L0.
+            ' handler through ErrorRoutine.
             Dim listViewHitTestInfo As ListViewHitTestInfo = ListViewData.HitTest(e.Location)
             Dim X As Integer = listViewHitTestInfo.Item.Index
             Dim Y As Integer = listViewHitTestInfo.Item.SubItems.IndexOf(listViewHitTestInfo.SubItem)
@@ -1039,7 +1039,7 @@ L0:
             LabelInfo.BringToFront()
         End If
         Exit Sub
-L0:
+ErrorRoutine:
         Err.Clear()
     End Sub
 
@@ -1050,7 +1050,7 @@ L0:
         Dim InfoMsg As String
         Dim AuxMsg As String
         RemoveLabelFileInfo()
-        On Error GoTo L0
+        On Error GoTo ErrorRoutine
         If PrinterSettings.InstalledPrinters.Count = 0 Then
             MsgBox("There is no printers installed." & vbCrLf & 'there is no installed printer
             "Unable to print or configure the print.", vbInformation, "Print")
@@ -1062,9 +1062,8 @@ L0:
         End If
         ReadUserData() 'update file configurations
         Dim Doc As New PrintDocument
-        Dim TP As String
+        Dim PagesText As String
         Dim EX As Integer
-        Dim H As String
         FontSize = 8 ' minimal font size allowed 
         FontName = ListViewData.Font.Name ' default font is set to listviewdata selected font 
         TotalData = ListViewData.Items.Count
@@ -1170,13 +1169,13 @@ L0:
             LinesPerPage = (TextHeight / StringHeight)
             TotalPages = TotalData / (LinesPerPage - 6)
             If TotalPages < (TotalData / (LinesPerPage - 6)) Then TotalPages = TotalPages + 1
-            TP = " pages?"
+            PagesText = " pages?"
             If TotalPages = 1 Then
-                TP = " page?"
+                PagesText = " page?"
             End If
             If (MsgBox("In ""Explore"" option only the visible data will be printed." & vbCrLf &
                       "Proceed with printing of (" & ArqFilesList.SelectedItem & "), " &
-                      "with" & " " & TotalPages & TP, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Arquivo")) = MsgBoxResult.No Then Exit Sub
+                      "with" & " " & TotalPages & PagesText, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Arquivo")) = MsgBoxResult.No Then Exit Sub
             CountPrints = CountPrints + 1
             AuxMsg = CStr(CountPrints)
             ' Pads the print counter to three digits, so 7 becomes "007", giving each printed
@@ -1195,14 +1194,14 @@ L0:
             LinesPerPage = (TextHeight / StringHeight) 'the document height and lines quantity by column
             TotalPages = TotalData / (LinesPerPage - 6) 'presenting it before printing
             If TotalPages < (TotalData / (LinesPerPage - 6)) Then TotalPages = TotalPages + 1 ' resut convertion
-            H = " pages?"
+            PagesText = " pages?"
             If TotalPages = 1 Then
-                H = " page?"
+                PagesText = " page?"
             End If
             If (MsgBox("In the ""Indexed by name"" option will print all" & vbCrLf &
                     "data, sorted by file name." & vbCrLf &
                     "Proceed with printing of: (" & ArqFilesList.SelectedItem & ") " &
-                    "with" & TotalPages & H, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Print")) = MsgBoxResult.No Then Exit Sub
+                    "with" & TotalPages & PagesText, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Print")) = MsgBoxResult.No Then Exit Sub
             Doc.DocumentName = ArqFilesList.SelectedItem
             AddHandler Doc.PrintPage, AddressOf TotalPrint ' load data according ExplorerTotal option
             Doc.Print()  ' at this point, print data until reaching limit or end of data
@@ -1210,7 +1209,7 @@ L0:
         End If
 ' Reached on any error above, or when no mode is checked. In that case Err.Number is 0 and nothing
 ' is shown.
-L0:
+ErrorRoutine:
         If Err.Number <> 0 Then
             InfoMsg = "Error n.º " & Str(Err.Number) & " generated by " & Err.Source & vbCrLf & Err.Description
             MsgBox(InfoMsg, MsgBoxStyle.Information, "Error") 'error message, if case
@@ -1225,7 +1224,7 @@ L0:
         Dim PrintLine As Integer = 4
         Dim SplitString As String
         Dim StringLimite As String
-        Dim Level As Integer = 0
+        Dim IconIndex As Integer = 0
         Dim DistFromBaseLine As Single
         ' Saved so that every tile of a sheet prints the same rows. They are restored at the end
         ' unless the last tile was printed.
@@ -1235,7 +1234,7 @@ L0:
         '=====================================================================================================
         '  --- write informations in the header ---
         StringLimite = ""
-        Level = 0
+        IconIndex = 0
         PrintFont = New Font(FontName, FontSize, FontStyle.Bold Or FontStyle.Italic)
         StringSize = ev.Graphics.MeasureString("Reference contents: " & Volume & "(" & ArqFilesList.SelectedItem & ")", PrintFont)
         DistFromBaseLine = Left_Margin + (TextWidth / 2) - (StringSize.Width / 2)
@@ -1271,10 +1270,10 @@ L0:
                 StringLimite = ListViewData.Items(CountItems).SubItems(I).Text
                 ' The image index set by TreeList tells the cell kind: 0 is a folder (bold and
                 ' shaded), above 0 a file, and -1 an empty cell that is not printed.
-                Level = ListView_GetSubItemImageIndex(ListViewData.Handle, CountItems, ListViewData.Columns(I).Index)
-                If Level > -1 Then
+                IconIndex = ListView_GetSubItemImageIndex(ListViewData.Handle, CountItems, ListViewData.Columns(I).Index)
+                If IconIndex > -1 Then
                     PrintFont.Dispose()
-                    If Level = 0 Then
+                    If IconIndex = 0 Then
                         PrintFont = New Font(FontName, FontSize, FontStyle.Bold)
                         If Color Then
                             ev.Graphics.FillRectangle(FolderColor, New Rectangle(CInt(CurPosition(J)), CInt(HeaderPrint),
@@ -1288,7 +1287,7 @@ L0:
                     Else
                         PrintFont = New Font(FontName, FontSize, FontStyle.Regular)
                     End If
-                    ev.Graphics.DrawImage(IconsImageList.Images(Level), CurPosition(J), HeaderPrint)
+                    ev.Graphics.DrawImage(IconsImageList.Images(IconIndex), CurPosition(J), HeaderPrint)
                     ev.Graphics.DrawString(StringLimite, PrintFont, Brushes.Black, CurPosition(J) + 20, HeaderPrint, New StringFormat) 'print a string with the folder/file name
                 End If
                 J = J + 1
@@ -1335,7 +1334,7 @@ L0:
 
     Private Sub ExplorerPrint(sender As Object, ev As System.Drawing.Printing.PrintPageEventArgs)
         ' --- printing (explorer list) ---
-        Dim U As Integer
+        Dim IconIndex As Integer
         Dim DistFromBaseLine As Single
         Dim PrintLine As Integer = 4
         Dim StringLimite As String
@@ -1345,7 +1344,7 @@ L0:
         Dim AuxValue2 As String
         Dim AuxSize2 As Single
         StringLimite = ""
-        U = 0
+        IconIndex = 0
         ' Columns are laid out right to left from the widths of sample strings for size, date and
         ' type. The name gets what is left, shifted 20 units for the icon. Only CurPosition
         ' indices 0 to 4 are used.
@@ -1374,9 +1373,9 @@ L0:
             If CountItems = TotalData Then Exit Do
             PrintFont = New Font(FontName, FontSize, FontStyle.Regular)
             StringLimite = ListViewData.Items(CountItems).SubItems(0).Text
-            U = ListViewData.Items(CountItems).ImageIndex
-            If U > -1 Then
-                ev.Graphics.DrawImage(IconsImageList.Images(U), Left_Margin, HeaderPrint)
+            IconIndex = ListViewData.Items(CountItems).ImageIndex
+            If IconIndex > -1 Then
+                ev.Graphics.DrawImage(IconsImageList.Images(IconIndex), Left_Margin, HeaderPrint)
             End If
             ' Long names are cut so they end before the Type column.
             StringLimite = CheckString(StringLimite, CurPosition(1) - CurPosition(0), ev)
@@ -1431,7 +1430,7 @@ L0:
 
     Private Sub TotalPrint(sender As Object, ev As System.Drawing.Printing.PrintPageEventArgs)
         ' --- printing (total list) ---
-        Dim U As Integer
+        Dim IconIndex As Integer
         Dim HeaderPrint As Single = 0
         Dim PrintLine As Integer = 4
         Dim StringLimite As String
@@ -1441,7 +1440,7 @@ L0:
         Dim AuxValue2 As String
         Dim AuxSize2 As Single
         Dim I As Integer
-        U = 1
+        IconIndex = 1
         StringLimite = ""
         CurPosition(0) = Left_Margin + 20
         ' Two columns mean the catalogue has neither date nor size, only File and Path. The path
@@ -1485,9 +1484,9 @@ L0:
             For I = 0 To ListViewData.Columns.Count - 1
                 StringLimite = ListViewData.Items(CountItems).SubItems(I).Text
                 If I = 0 Then
-                    U = ListViewData.Items(CountItems).ImageIndex
-                    If U > -1 Then
-                        ev.Graphics.DrawImage(IconsImageList.Images(U), Left_Margin, HeaderPrint)
+                    IconIndex = ListViewData.Items(CountItems).ImageIndex
+                    If IconIndex > -1 Then
+                        ev.Graphics.DrawImage(IconsImageList.Images(IconIndex), Left_Margin, HeaderPrint)
                     End If
                 End If
                 If StringLimite <> "" Then
@@ -1638,10 +1637,10 @@ L0:
 
     Private Sub ListViewPath_ColumnClick(sender As Object, e As ColumnClickEventArgs) Handles ListViewPath.ColumnClick
         '  --- change of path by column click ---
-        Dim Auxtextdir As String
-        On Error GoTo L0
+        Dim OldCurPath As String
+        On Error GoTo ErrorRoutine
         RemoveLabelFileInfo()
-        Auxtextdir = CurPath
+        OldCurPath = CurPath
         Dim ClickedPath As Integer = e.Column
         CurPath = ""
         ' Clicking a "<" column acts like clicking the folder just left of it.
@@ -1657,9 +1656,9 @@ L0:
             CurPath = Replace(CurPath, "<", "\")
             CurPath = Mid(CurPath, 2, Len(CurPath) - 1)
         End If
-        If CurPath <> Auxtextdir Then ShowCurPath(CurPath)
+        If CurPath <> OldCurPath Then ShowCurPath(CurPath)
         Exit Sub
-L0:
+ErrorRoutine:
         Err.Clear()
     End Sub
 
